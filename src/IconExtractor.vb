@@ -59,7 +59,7 @@ Public Class IconExtractor
         End Try
     End Sub
 
-    ' The folder and every folder under it, in order. A folder that can't be read adds none.
+    ' The folder and every folder under it, in order. A folder that can't be read adds nothing under it.
     Private Sub AddFolders(ByVal folder As String, ByVal folders As List(Of String))
         folders.Add(folder)
         Try
