@@ -23,7 +23,7 @@ Partial Class Form1
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
         Me.btnStart = New System.Windows.Forms.Button()
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
-        Me.lblProgress22 = New System.Windows.Forms.Label()
+        Me.lblLoadingIcons = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.lblFile = New System.Windows.Forms.Label()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
@@ -80,15 +80,15 @@ Partial Class Form1
         Me.btnStart.Text = "Start"
         Me.btnStart.UseVisualStyleBackColor = False
         '
-        'lblProgress22
+        'lblLoadingIcons
         '
-        Me.lblProgress22.Location = New System.Drawing.Point(3, 440)
-        Me.lblProgress22.Name = "lblProgress22"
-        Me.lblProgress22.Size = New System.Drawing.Size(161, 18)
-        Me.lblProgress22.TabIndex = 3
-        Me.lblProgress22.Text = "Scanning for duplicates..."
-        Me.lblProgress22.TextAlign = System.Drawing.ContentAlignment.BottomLeft
-        Me.lblProgress22.Visible = False
+        Me.lblLoadingIcons.Location = New System.Drawing.Point(3, 440)
+        Me.lblLoadingIcons.Name = "lblLoadingIcons"
+        Me.lblLoadingIcons.Size = New System.Drawing.Size(161, 18)
+        Me.lblLoadingIcons.TabIndex = 3
+        Me.lblLoadingIcons.Text = "Scanning for duplicates..."
+        Me.lblLoadingIcons.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        Me.lblLoadingIcons.Visible = False
         '
         'Label2
         '
@@ -380,7 +380,7 @@ Partial Class Form1
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.PictureBox1)
         Me.Controls.Add(Me.chkNoDuplicates)
-        Me.Controls.Add(Me.lblProgress22)
+        Me.Controls.Add(Me.lblLoadingIcons)
         Me.Controls.Add(Me.Panel2)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MainMenuStrip = Me.MenuStrip1
@@ -407,7 +407,7 @@ Partial Class Form1
 
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents lblProgress22 As System.Windows.Forms.Label
+    Friend WithEvents lblLoadingIcons As System.Windows.Forms.Label
     Friend WithEvents lblFile As System.Windows.Forms.Label
     Friend WithEvents btnStart As System.Windows.Forms.Button
     Friend WithEvents chkNoDuplicates As System.Windows.Forms.CheckBox

@@ -194,7 +194,7 @@ Public Class Form1
     End Sub
 
     Private Sub LoadingCurrentIcons(ByVal current As Integer, ByVal total As Integer)
-        lblProgress22.Text = "Loading current icons: " & current & " of " & total & "."
+        lblLoadingIcons.Text = "Loading current icons: " & current & " of " & total & "."
         Application.DoEvents()
     End Sub
 

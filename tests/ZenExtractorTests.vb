@@ -73,7 +73,7 @@ Public Class ZenExtractorTests
                                      form.chkNoDuplicates.Checked = True
                                      Assert.Equal("1 Icons Extracted", Extract(form))
                                      Assert.Equal("0 Icons Extracted", Extract(form))
-                                     Assert.Equal("Loading current icons: 1 of 1.", form.lblProgress22.Text)
+                                     Assert.Equal("Loading current icons: 1 of 1.", form.lblLoadingIcons.Text)
                                      form.chkNoDuplicates.Checked = False
                                      Assert.Equal("2 Icons Extracted", Extract(form))
                                  End Sub)
