@@ -14,7 +14,7 @@ Public Class Form1
     Dim strFilter() As String = {"*.dll", "*.exe", "*.ico"}
     Dim th As Thread
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
+    Private Sub btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
 
         'If we aren't currently scanning
         If Not fActiveScan = True Then
